@@ -202,6 +202,13 @@ Public Class AppData
         Return (GetPaletteNode(sPaletteName) IsNot Nothing)
     End Function
 
+    Public Function PaletteIsEmpty(sPaletteName As String) As Boolean
+        LoadData()
+        Dim oPalette As XmlNode = GetPaletteNode(sPaletteName)
+
+        Return (oPalette IsNot Nothing AndAlso Not oPalette.HasChildNodes)
+    End Function
+
     Public Shared Function ValidDataFile(sFileNAme As String) As Boolean
         Return True
     End Function

@@ -62,6 +62,7 @@ Partial Class frmMain
         Me.ToolTips = New System.Windows.Forms.ToolTip(Me.components)
         Me.ColorDialog = New System.Windows.Forms.ColorDialog()
         Me.cmsTrayMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.niTrayIcon = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.cmsTrayMenu_Activate = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.cmsTrayMenu_Exit = New System.Windows.Forms.ToolStripMenuItem()
@@ -527,6 +528,13 @@ Partial Class frmMain
         Me.cmsTrayMenu.ShowImageMargin = False
         Me.cmsTrayMenu.Size = New System.Drawing.Size(142, 54)
         '
+        'niTrayIcon
+        '
+        Me.niTrayIcon.ContextMenuStrip = Me.cmsTrayMenu
+        Me.niTrayIcon.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.niTrayIcon.Text = "qualaTor"
+        Me.niTrayIcon.Visible = True
+        '
         'cmsTrayMenu_Activate
         '
         Me.cmsTrayMenu_Activate.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
@@ -927,6 +935,7 @@ Partial Class frmMain
     Friend WithEvents ToolTips As System.Windows.Forms.ToolTip
     Friend WithEvents ColorDialog As System.Windows.Forms.ColorDialog
     Friend WithEvents cmsTrayMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents niTrayIcon As System.Windows.Forms.NotifyIcon
     Friend WithEvents cmsTrayMenu_Activate As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents cmsTrayMenu_Exit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator

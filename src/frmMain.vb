@@ -43,6 +43,8 @@ Public Class frmMain
 				If ActiveControl.GetType().Name.ToUpper = "BUTTON" Then
 					If keyData = Keys.Up Or keyData = Keys.Down Then
 						ButtonKeyUpDown(ActiveControl, keyData)
+						' The key is used up, so the default arrow handling does not move focus on again.
+						Return True
 					End If
 				End If
 			End If
@@ -514,11 +516,30 @@ Public Class frmMain
 	End Sub
 
 	Private Sub tsmiFile_Save_Click(sender As Object, e As EventArgs) Handles tsmiFile_Save.Click
-
+		btnSave_Click(Nothing, Nothing)
 	End Sub
 
+	''' <summary>
+	''' Saves the edited swatches as a new palette, which becomes the current one. The palette the
+	''' edits started from keeps its colors as last saved.
+	''' </summary>
 	Private Sub tsmiFile_SaveAs_Click(sender As Object, e As EventArgs) Handles tsmiFile_SaveAs.Click
-		MsgBox("TODO - XYZ - SaveAs Click")
+		Dim sName As String = InputBox("Enter name for new palette:", "Save Palette As").Trim
+
+		If sName.Length = 0 Then Exit Sub
+
+		Try
+			cAppData.AddPalette(sName)
+		Catch ex As Exception
+			MsgBox("Error adding palette (""" & sName & """)" & vbCrLf &
+					ex.Message, , "Save Palette As Error")
+			Exit Sub
+		End Try
+
+		cCurrPalette = sName
+		SavePalette()
+		LoadPalettesList()
+		SetPaletteCombo(sName, False)
 	End Sub
 
 	Private Sub ActivateApp()
@@ -606,9 +627,12 @@ Public Class frmMain
 			Exit Sub
 		End If
 
-		' A data file whose only palette is Default gets the current swatch colors saved under
-		' that name. cCurrPalette is set first because SavePalette writes to the palette it names.
-		If cAppData.PalettesList.Count = 1 And cAppData.PalettesList()(0).ToString.Trim.ToUpper = "DEFAULT" Then
+		cAppData.DataFile = sFileName
+
+		' A data file whose only palette is an empty Default gets the current swatch colors saved
+		' under that name. cCurrPalette is set first because SavePalette writes to the palette it
+		' names.
+		If cAppData.PalettesList.Count = 1 And cAppData.PalettesList()(0).ToString.Trim.ToUpper = "DEFAULT" AndAlso cAppData.PaletteIsEmpty("Default") Then
 			' No palettes, create "Default" palette as default
 			cCurrPalette = "Default"
 			SavePalette()
