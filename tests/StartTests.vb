@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' The program starts, and its About dialog and Eye Dropper work from their buttons.
 ''' </summary>
