@@ -216,6 +216,7 @@ Public Class frmMain
 			oINI.SetValue("General", "LastDataFile", cAppData.DataFile)
 			oINI.SetValue("General", "LastFormPosition", Point_ToString(Me.Location))
 			If cmbPalettes.SelectedItem IsNot Nothing Then oINI.SetValue("General", "LastPalette", cmbPalettes.SelectedItem.ToString.Trim)
+			niTrayIcon.Dispose()
 
 		End If
 

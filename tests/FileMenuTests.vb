@@ -53,6 +53,7 @@ Public Class FileMenuTests
         Application.DoEvents()
         Assert.False(oMain.Visible)
         Assert.True(File.Exists(SettingsFile))
+        Assert.Null(oMain.niTrayIcon.Icon)
     End Sub
 
     <Fact>
