@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: WatchDialogs>
 
 ''' <summary>
 ''' Starts frmMain as the program does, with its settings in a folder of the tests' own, and answers
@@ -14,6 +15,13 @@ Friend Module Helpers
     Friend ReadOnly SettingsFile As String = Path.Combine(WorkFolder, "config", "SOLRENEX", "qualaTor_Settings.xml")
 
     Private cAnswered As New List(Of Form)
+    ' The forms whose answers run now, such as frmPaletteMaint while it answers its own dialogs.
+    Private cAnswering As New List(Of Form)
+    ' The answers waiting for a modal form, in the order the test asked for them.
+    Private cWaiting As New List(Of Timer)
+    ' The modal forms left open with no answer running, with when each was first seen.
+    Private cLeftOpen As New Dictionary(Of Form, Date)
+    Private oWatch As Timer
 
     Sub New()
         ' frmMain keeps its settings under the application data folder, which Mono takes from here.
@@ -44,28 +52,67 @@ Friend Module Helpers
     End Sub
 
     ''' <summary>
-    ''' Waits for the next modal form to open, hands it to oFill, then clicks its button sButton.
+    ''' Waits, behind the answers asked for before it, for the next modal form to open, hands it to
+    ''' oFill, then clicks its button sButton.
     ''' </summary>
     Friend Sub Answer(sButton As String, Optional oFill As Action(Of Form) = Nothing)
         Dim oTimer As New Timer With {.Interval = 50}
         ' A dialog answered before is passed over while it is still open, so a nested one gets the
         ' next answer; once closed, it may open again.
         cAnswered.RemoveAll(Function(f) Not f.Visible)
+        cWaiting.Add(oTimer)
         AddHandler oTimer.Tick,
             Sub()
+                ' Only the first answer waiting takes a form, so that answers go out in the order asked.
+                If cWaiting.IndexOf(oTimer) <> 0 Then Exit Sub
                 For Each oForm As Form In Application.OpenForms
                     If oForm.Modal AndAlso oForm.Visible AndAlso Not cAnswered.Contains(oForm) Then
                         oTimer.Stop()
+                        cWaiting.Remove(oTimer)
                         cAnswered.Add(oForm)
-                        If oFill IsNot Nothing Then oFill(oForm)
-                        For Each oControl As Control In oForm.Controls
-                            If TypeOf oControl Is Button AndAlso oControl.Text = sButton Then DirectCast(oControl, Button).PerformClick()
-                        Next
+                        cAnswering.Add(oForm)
+                        Try
+                            If oFill IsNot Nothing Then oFill(oForm)
+                            For Each oControl As Control In oForm.Controls
+                                If TypeOf oControl Is Button AndAlso oControl.Text = sButton Then DirectCast(oControl, Button).PerformClick()
+                            Next
+                        Finally
+                            cAnswering.Remove(oForm)
+                        End Try
                         Exit Sub
                     End If
                 Next
             End Sub
         oTimer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Before a test, watches its modal forms: one left open for 5 seconds with no answer running is
+    ''' closed, so that its test fails instead of hanging the run. After it, drops the answers left waiting.
+    ''' </summary>
+    Friend Sub WatchDialogs(bStart As Boolean)
+        If Not bStart Then
+            oWatch.Dispose()
+            cWaiting.ForEach(Sub(t) t.Dispose())
+            cWaiting.Clear()
+            Exit Sub
+        End If
+        cLeftOpen.Clear()
+        oWatch = New Timer With {.Interval = 250}
+        AddHandler oWatch.Tick,
+            Sub()
+                For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList
+                    If Not (oForm.Modal AndAlso oForm.Visible) OrElse cAnswering.Contains(oForm) Then
+                        cLeftOpen.Remove(oForm)
+                    ElseIf Not cLeftOpen.ContainsKey(oForm) Then
+                        cLeftOpen(oForm) = Now
+                    ElseIf Now > cLeftOpen(oForm).AddSeconds(5) Then
+                        cLeftOpen.Remove(oForm)
+                        oForm.Close()
+                    End If
+                Next
+            End Sub
+        oWatch.Start()
     End Sub
 
     ''' <summary>
@@ -120,3 +167,20 @@ Friend Module Helpers
     End Sub
 
 End Module
+
+''' <summary>
+''' Runs WatchDialogs around every test.
+''' </summary>
+<AttributeUsage(AttributeTargets.Assembly)>
+Public Class WatchDialogsAttribute
+    Inherits Xunit.Sdk.BeforeAfterTestAttribute
+
+    Public Overrides Sub Before(oTest As MethodInfo)
+        WatchDialogs(True)
+    End Sub
+
+    Public Overrides Sub After(oTest As MethodInfo)
+        WatchDialogs(False)
+    End Sub
+
+End Class
