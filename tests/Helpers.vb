@@ -87,16 +87,10 @@ Friend Module Helpers
     End Sub
 
     ''' <summary>
-    ''' Before a test, watches its modal forms: one left open for 5 seconds with no answer running is
-    ''' closed, so that its test fails instead of hanging the run. After it, drops the answers left waiting.
+    ''' Watches a test's modal forms: one left open for 5 seconds with no answer running is closed, so
+    ''' that its test fails instead of hanging the run.
     ''' </summary>
-    Friend Sub WatchDialogs(bStart As Boolean)
-        If Not bStart Then
-            oWatch.Dispose()
-            cWaiting.ForEach(Sub(t) t.Dispose())
-            cWaiting.Clear()
-            Exit Sub
-        End If
+    Friend Sub WatchDialogs()
         cLeftOpen.Clear()
         oWatch = New Timer With {.Interval = 250}
         AddHandler oWatch.Tick,
@@ -113,6 +107,15 @@ Friend Module Helpers
                 Next
             End Sub
         oWatch.Start()
+    End Sub
+
+    ''' <summary>
+    ''' After a test, ends its watch and drops the answers it left waiting.
+    ''' </summary>
+    Friend Sub DropAnswers()
+        oWatch.Dispose()
+        cWaiting.ForEach(Sub(t) t.Dispose())
+        cWaiting.Clear()
     End Sub
 
     ''' <summary>
@@ -169,18 +172,18 @@ Friend Module Helpers
 End Module
 
 ''' <summary>
-''' Runs WatchDialogs around every test.
+''' Runs WatchDialogs before every test and DropAnswers after it.
 ''' </summary>
 <AttributeUsage(AttributeTargets.Assembly)>
 Public Class WatchDialogsAttribute
     Inherits Xunit.Sdk.BeforeAfterTestAttribute
 
     Public Overrides Sub Before(oTest As MethodInfo)
-        WatchDialogs(True)
+        WatchDialogs()
     End Sub
 
     Public Overrides Sub After(oTest As MethodInfo)
-        WatchDialogs(False)
+        DropAnswers()
     End Sub
 
 End Class
