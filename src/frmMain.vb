@@ -286,12 +286,10 @@ Public Class frmMain
 	End Sub
 
 	Private Sub pnlActiveColor_MouseClick(sender As Object, e As MouseEventArgs) Handles pnlActiveColor.MouseClick
-		Dim oProperty As MouseButtons
 		Dim oResult As DialogResult
 
-		oProperty = e.Button
 		' A left click edits only the active color and leaves the palette swatches unchanged.
-		If oProperty = MouseButtons.Left Then
+		If e.Button = MouseButtons.Left Then
 			' Call color dialog to updated active color
 			ColorDialog.Color = pnlActiveColor.BackColor
 			oResult = ColorDialog.ShowDialog
@@ -307,10 +305,7 @@ Public Class frmMain
 	End Sub
 
 	Private Sub pnlActiveColor_MouseDown(sender As Object, e As MouseEventArgs) Handles pnlActiveColor.MouseDown
-		Dim oProperty As MouseButtons
-
-		oProperty = e.Button
-		If oProperty = MouseButtons.Right Then
+		If e.Button = MouseButtons.Right Then
 			' Right-dragging the active panel sends no target, because the receiving swatch
 			' supplies its own name.
 			DirectCast(sender, Panel).DoDragDrop(BuildDragDropData("COLORDRAG", DirectCast(sender, Panel).Name.Trim, ""), DragDropEffects.Copy)
@@ -373,10 +368,10 @@ Public Class frmMain
 				Select Case True
 					Case sSourceControl.Trim.ToUpper = "PNLACTIVECOLOR"
 						' Warn and offer way out
-						If DirectCast(sender, Button).BackColor <> Me.Controls("PnlActiveColor").BackColor Then
+						If DirectCast(sender, Button).BackColor <> pnlActiveColor.BackColor Then
 							If MsgBoxResult.Yes = MsgBox("Replace palette color?    ", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Update Color") Then
 								UndoEntry_Add()
-								DirectCast(sender, Button).BackColor = Me.Controls("PnlActiveColor").BackColor
+								DirectCast(sender, Button).BackColor = pnlActiveColor.BackColor
 								SetButtons()
 							End If
 						End If
@@ -399,10 +394,7 @@ Public Class frmMain
 	End Sub
 
 	Private Sub PaletteColorButton_MouseMove(sender As Object, e As MouseEventArgs) Handles btnColor32.MouseMove, btnColor31.MouseMove, btnColor30.MouseMove, btnColor29.MouseMove, btnColor28.MouseMove, btnColor27.MouseMove, btnColor26.MouseMove, btnColor25.MouseMove, btnColor24.MouseMove, btnColor23.MouseMove, btnColor22.MouseMove, btnColor21.MouseMove, btnColor20.MouseMove, btnColor19.MouseMove, btnColor18.MouseMove, btnColor17.MouseMove, btnColor16.MouseMove, btnColor15.MouseMove, btnColor14.MouseMove, btnColor13.MouseMove, btnColor12.MouseMove, btnColor11.MouseMove, btnColor10.MouseMove, btnColor9.MouseMove, btnColor8.MouseMove, btnColor7.MouseMove, btnColor6.MouseMove, btnColor5.MouseMove, btnColor4.MouseMove, btnColor3.MouseMove, btnColor2.MouseMove, btnColor1.MouseMove
-		Dim oProperty As MouseButtons
-
-		oProperty = e.Button
-		If oProperty = MouseButtons.Right Then
+		If e.Button = MouseButtons.Right Then
 			' Right-button movement over a swatch starts a drag carrying only the source name.
 			DirectCast(sender, Button).DoDragDrop(BuildDragDropData("COLORDRAG", DirectCast(sender, Control).Name.Trim, ""), DragDropEffects.Copy)
 		End If
@@ -410,14 +402,12 @@ Public Class frmMain
 	End Sub
 
 	Private Sub PaletteColorButton_MouseUp(sender As Object, e As MouseEventArgs) Handles btnColor32.MouseUp, btnColor31.MouseUp, btnColor30.MouseUp, btnColor29.MouseUp, btnColor28.MouseUp, btnColor27.MouseUp, btnColor26.MouseUp, btnColor25.MouseUp, btnColor24.MouseUp, btnColor23.MouseUp, btnColor22.MouseUp, btnColor21.MouseUp, btnColor20.MouseUp, btnColor19.MouseUp, btnColor18.MouseUp, btnColor17.MouseUp, btnColor16.MouseUp, btnColor15.MouseUp, btnColor14.MouseUp, btnColor13.MouseUp, btnColor12.MouseUp, btnColor11.MouseUp, btnColor10.MouseUp, btnColor9.MouseUp, btnColor8.MouseUp, btnColor7.MouseUp, btnColor6.MouseUp, btnColor5.MouseUp, btnColor4.MouseUp, btnColor3.MouseUp, btnColor2.MouseUp, btnColor1.MouseUp
-		Dim oProperty As MouseButtons
 		Dim oButton As Control
 		Dim oResult As DialogResult
 
-		oProperty = e.Button
 		' A right-click edits this swatch itself through the color dialog. The undo entry is added
 		' only when the dialog returns OK.
-		If oProperty = MouseButtons.Right Then
+		If e.Button = MouseButtons.Right Then
 			' Call color dialog to updated active color
 			oButton = DirectCast(sender, Button)
 			ColorDialog.Color = oButton.BackColor
