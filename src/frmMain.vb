@@ -902,11 +902,11 @@ Public Class frmMain
 		If Key = Keys.Down Or Key = Keys.Up Then
 			lBtnID = ButtonID(Btn.Name)
 			If Key = Keys.Down Then
-				If lBtnID < 17 Then
+				If lBtnID <= nWidth Then
 					lBtnID = lBtnID + nWidth
 				End If
 			Else ' Left open for an ElseIf if ever needed
-				If lBtnID > 16 Then
+				If lBtnID > nWidth Then
 					lBtnID = lBtnID - nWidth
 				End If
 			End If
