@@ -71,7 +71,7 @@ Module Procs
     End Function
 
     Public Function Color_ToHexString(ByVal c As Color) As String
-        Return Color_ToHexString(CInt(c.R), CInt(c.G), CInt(c.B))
+        Return Color_ToHexString(c.R, c.G, c.B)
     End Function 'Color_ToHexString 
 
     ''' <summary>
@@ -105,9 +105,9 @@ Module Procs
     ''' </summary>
     Public Function Color_ToRGBString(ByVal c As Color) As String
         Dim s As String = ""
-        s = s & CInt(c.R).ToString & ","
-        s = s & CInt(c.G).ToString & ","
-        s = s & CInt(c.B).ToString
+        s = s & c.R.ToString & ","
+        s = s & c.G.ToString & ","
+        s = s & c.B.ToString
 
         Return s
 
@@ -122,7 +122,7 @@ Module Procs
         Dim sKeepers As String = "0123456789"
         Dim sWork As String
         Dim iSeg As Long = -1
-        Dim iNew As String = ""
+        Dim sChar As String = ""
 
         If SegStr.Trim.Length = 0 Then
             Return False
@@ -130,8 +130,8 @@ Module Procs
 
         sWork = SegStr
         For iSeg = 0 To sWork.Length - 1
-            iNew = sWork.Substring(iSeg, 1)
-            If sKeepers.IndexOf(iNew) = -1 Then
+            sChar = sWork.Substring(iSeg, 1)
+            If sKeepers.IndexOf(sChar) = -1 Then
                 Return False
             End If
         Next
@@ -181,7 +181,7 @@ Module Procs
         Dim sKeepers As String = "0123456789ABCDEF"
         Dim sWork As String
         Dim iSeg As Int16
-        Dim iNew As String = ""
+        Dim sChar As String = ""
 
         sWork = HexString.Trim.ToUpper
         If sWork.Length = 0 Then
@@ -197,8 +197,8 @@ Module Procs
         End If
 
         For iSeg = 0 To 5
-            iNew = sWork.Substring(iSeg, 1)
-            If sKeepers.IndexOf(iNew) < 0 Then
+            sChar = sWork.Substring(iSeg, 1)
+            If sKeepers.IndexOf(sChar) < 0 Then
                 Return False
             End If
         Next
