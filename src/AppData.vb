@@ -120,7 +120,7 @@ Public Class AppData
         ' --- update name ---
         For Each oAttr In oPalette.Attributes
             If (oAttr.Name.Trim.ToUpper = "NAME") Then
-                oAttr.Value() = sNewName
+                oAttr.Value = sNewName
             End If
         Next
         SaveData()
@@ -234,7 +234,7 @@ Public Class AppData
 
         ' --- name attr ---
         oAttr = cXML.CreateAttribute("name")
-        oAttr.Value() = sPaletteName
+        oAttr.Value = sPaletteName
 
         ' --- add ---
         oPalette.Attributes.Append(oAttr)
