@@ -408,7 +408,7 @@ Public Class frmMain
 		' A right-click edits this swatch itself through the color dialog. The undo entry is added
 		' only when the dialog returns OK.
 		If e.Button = MouseButtons.Right Then
-			' Call color dialog to updated active color
+			' Call color dialog to update this swatch
 			oButton = DirectCast(sender, Button)
 			ColorDialog.Color = oButton.BackColor
 			oResult = ColorDialog.ShowDialog
